@@ -1,0 +1,140 @@
+Module Procesos
+    Dim hexxa, value As String
+    Dim contador As Integer
+    Dim cadena_value1(1000) As String
+    Dim cadena_value2(1000) As String
+    Dim mitabla(500) As String
+    ''' <summary>
+    ''' Holds the bytes read by Visualizar, so Length must not exceed 900000.
+    ''' </summary>
+    Dim cadena_global(900000) As Byte
+    Function Visualizar(ByVal code As Long, ByVal Caja_texto As String, ByVal Length As Integer) As String
+        Dim Bit1, Bit2 As Byte
+        Dim dialogos As String
+        Dim ArchivoSec, k, n, conta, contar As Integer
+        Dim Bite1, Bite2 As String
+        Dim sol As String
+        Dim iterador As Integer
+        Dim cadena_temp() As Byte
+        Dim total_hex() As String
+        Dim puntero As Integer
+        With Nutzor
+
+            ReDim cadena_temp(Length)
+            ReDim total_hex(Length)
+            ArchivoSec = FreeFile()
+            contador = 0
+            iterador = 1
+            FileOpen(ArchivoSec, Caja_texto, OpenMode.Binary)
+            For conta = 0 To Length
+                ' Binary-mode record positions are 1-based, so code is a zero-based file offset.
+                ' The loop reads Length+1 bytes so that the pair lookup still has a following byte
+                ' at the last position.
+                FileGet(ArchivoSec, cadena_temp(conta), code + 1)
+                code = code + 1
+                cadena_global(conta) = cadena_temp(conta)
+            Next
+            FileClose(ArchivoSec)
+            Dim vfk As String
+            For k = 0 To Length - 1
+                Bit1 = cadena_global(k)
+                Bite1 = Hex(Bit1)
+                puntero = k
+                puntero = puntero + 1
+                Bit2 = cadena_global(puntero)
+                Bite2 = Hex(Bit2)
+                ' Hex gives no leading zero and uses uppercase, so table keys must be two
+                ' uppercase digits per byte: 10 becomes "0A".
+                If Len(Bite1) = 1 Then
+                    Bite1 = "0" + Bite1
+                End If
+                If Len(Bite2) = 1 Then
+                    Bite2 = "0" + Bite2
+                End If
+                vfk = Bite1 + Bite2
+
+                ' Entries are tried in table order, and the first one matching either the single
+                ' byte or the byte pair wins. Only slots 0 to 500 are searched.
+                For n = 0 To 500
+                    If Bite1 = cadena_value1(n) Then
+                        total_hex(k) = cadena_value2(n)
+                        contador = contador + 1
+                        .txtcontar.Text = CStr(contador)
+                        Exit For
+                    Else
+                        If Bite1 <> cadena_value1(n) Then
+                            sol = "<" & Bite1 & ">"
+                            total_hex(k) = sol
+                        End If
+                    End If
+                    If vfk = cadena_value1(n) Then
+                        total_hex(k) = cadena_value2(n)
+                        ' A pair match consumes the next byte too, so that byte's slot stays empty
+                        ' and adds nothing to the text.
+                        k = k + 1
+                        contador = contador + 1
+                        .txtcontar.Text = CStr(contador)
+                        Exit For
+                    End If
+                Next
+                Bite1 = ""
+
+            Next
+            contar = 0
+            For iterador = 0 To Length - 1
+                ' This must equal the value Loadtable stores for "/" lines, or no dialogue is
+                ' counted.
+                If total_hex(iterador) = "<END>" & vbCrLf & vbCrLf Then
+                    contar = contar + 1
+                End If
+                dialogos = dialogos & total_hex(iterador)
+                .txtInfotabla.Text = "N°Diálogos: " & CStr(contar)
+            Next
+        End With
+        Visualizar = dialogos
+
+    End Function
+    Sub Loadtable()
+        Dim TablaLeeR As String
+        Dim Tablafich As String
+        Dim TablaSec, index As Integer
+        With Nutzor
+            TablaSec = FreeFile()
+            .tablaload.ShowDialog()
+            Tablafich = .tablaload.FileName
+            If Tablafich = "" Then
+                MsgBox("Por favor piense bien qué clase de Tabla va a usar")
+                .txtInfotabla.Text = "Esperando..."
+            Else
+                FileOpen(TablaSec, Tablafich, OpenMode.Input)
+                .txtInfotabla.Text = "Tabla Lista"
+                Do While Not EOF(TablaSec)
+                    TablaLeeR = LineInput(TablaSec)
+                    If InStr(1, TablaLeeR, "=") > 0 Then
+                        ' For "41=A", the key is "41" and the value is "A".
+                        hexxa = Microsoft.VisualBasic.Left(TablaLeeR, InStr(TablaLeeR, "=") - 1)
+                        value = Microsoft.VisualBasic.Right(TablaLeeR, Len(TablaLeeR) - InStr(TablaLeeR, "="))
+                        cadena_value1(index) = hexxa
+                        cadena_value2(index) = value
+                    End If
+
+                    If Microsoft.VisualBasic.Left(TablaLeeR, 1) = "/" Then
+                        hexxa = Microsoft.VisualBasic.Right(TablaLeeR, Len(TablaLeeR) - 1)
+                        value = "<END>" & vbCrLf & vbCrLf
+                        cadena_value1(index) = hexxa
+                        cadena_value2(index) = value
+                    End If
+                    If Microsoft.VisualBasic.Left(TablaLeeR, 1) = "*" Then
+                        hexxa = Microsoft.VisualBasic.Right(TablaLeeR, Len(TablaLeeR) - 1)
+                        value = vbCrLf
+                        cadena_value1(index) = hexxa
+                        cadena_value2(index) = value
+                    End If
+                    ' Every line takes a slot, even one with no entry.
+                    index = index + 1
+                Loop
+                FileClose(TablaSec)
+            End If
+        End With
+    End Sub
+End Module
