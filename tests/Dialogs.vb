@@ -16,9 +16,10 @@ Module Dialogs
                 last = top
                 Dim answer = pending.Dequeue()
                 If pending.Count = 0 Then timer.Stop()
-                Dim buttons = Controls(top).OfType(Of Button)()
+                Dim all = Controls(top).ToList()
+                Dim buttons = all.OfType(Of Button)()
                 If answer <> "OK" AndAlso answer <> "Cancel" Then
-                    Controls(top).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = answer
+                    all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = answer
                     buttons.First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
                 Else
                     buttons.First(Function(b) b.Text = answer).PerformClick()

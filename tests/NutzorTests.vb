@@ -32,11 +32,6 @@ Public Class NutzorTests
         button.PerformClick()
     End Sub
 
-    Private Sub LoadRomAndTable()
-        Press(window.Button3, rom)
-        Press(window.Ctabla1a, table)
-    End Sub
-
     <Fact>
     Sub StartWaitsForARom()
         Assert.Equal("Esperando...", window.txtInfotabla.Text)
@@ -64,7 +59,8 @@ Public Class NutzorTests
 
     <Fact>
     Sub VisualizarDecodesCountsBytesAndDialogues()
-        LoadRomAndTable()
+        Press(window.Button3, rom)
+        Press(window.Ctabla1a, table)
         window.txtI.Text = "2"
         window.txtF.Text = "F"
         window.Button1.PerformClick()
@@ -111,12 +107,12 @@ Public Class NutzorTests
     <Fact>
     Sub AddressBoxesTakeHexDigitsAndBackspaceOnly()
         Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim blocked = {"g", "-", vbCr}
         For Each box In {window.txtI, window.txtF}
-            For Each key In {"7", "a", "F", Chr(8), "g", "-", vbCr}
+            For Each key In {"7", "a", "F", Chr(8)}.Concat(blocked)
                 Dim press As New KeyPressEventArgs(key)
                 onKeyPress.Invoke(box, {press})
-                Dim passes = key <> "g" AndAlso key <> "-" AndAlso key <> vbCr
-                Assert.Equal(Not passes, press.Handled)
+                Assert.Equal(blocked.Contains(key), press.Handled)
             Next
         Next
     End Sub
