@@ -48,7 +48,7 @@ Public Class Nutzor
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If guardar.ShowDialog() <> DialogResult.OK Then Exit Sub
-        ' Any error while writing jumps to l99, which does nothing with it.
+        ' Any error while writing jumps to l99, which tells the user.
         On Error GoTo l99
         Dim lista As String
         lista = txtmostrar.Text
@@ -60,6 +60,7 @@ Public Class Nutzor
 l99:
         If Err.Number = 0 Then
         Else
+            MsgBox("No se pudo guardar el texto: " & Err.Description)
         End If
     End Sub
 
@@ -94,8 +95,8 @@ l99:
         darksora = Val("&H" & waytocloud)
         poised = darksora - sampau
         ' Maximum is worked out again from the address boxes on every change, so later edits to
-        ' them take effect.
-        Progreso.Maximum = poised
+        ' them take effect. A start after the end gives 0.
+        Progreso.Maximum = Math.Max(poised, 0)
         ' Value is only set while it is below Maximum, which keeps it inside the bar's range.
         If Val(txtcontar.Text) < poised Then
             Progreso.Value = Val(txtcontar.Text)

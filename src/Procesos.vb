@@ -29,8 +29,8 @@ Module Procesos
             For conta = 0 To Length
                 ' Binary-mode record positions are 1-based, so code is a zero-based file offset.
                 ' The loop reads Length+1 bytes so that the pair lookup still has a following byte
-                ' at the last position.
-                FileGet(ArchivoSec, cadena_temp(conta), code + 1)
+                ' at the last position. Bytes past the end of the file stay 0.
+                If code < LOF(ArchivoSec) Then FileGet(ArchivoSec, cadena_temp(conta), code + 1)
                 code = code + 1
                 cadena_global(conta) = cadena_temp(conta)
             Next
@@ -54,8 +54,8 @@ Module Procesos
                 vfk = Bite1 + Bite2
 
                 ' Entries are tried in table order, and the first one matching either the single
-                ' byte or the byte pair wins. Only slots 0 to 500 are searched.
-                For n = 0 To 500
+                ' byte or the byte pair wins.
+                For n = 0 To UBound(cadena_value1)
                     If Bite1 = cadena_value1(n) Then
                         total_hex(k) = cadena_value2(n)
                         contador = contador + 1
@@ -108,8 +108,11 @@ Module Procesos
             Else
                 FileOpen(TablaSec, Tablafich, OpenMode.Input)
                 .txtInfotabla.Text = "Tabla Lista"
+                ' A new table replaces the old one, and the slots grow with its lines.
+                ReDim cadena_value1(0), cadena_value2(0)
                 Do While Not EOF(TablaSec)
                     TablaLeeR = LineInput(TablaSec)
+                    ReDim Preserve cadena_value1(index), cadena_value2(index)
                     If InStr(1, TablaLeeR, "=") > 0 Then
                         ' For "41=A", the key is "41" and the value is "A".
                         hexxa = Microsoft.VisualBasic.Left(TablaLeeR, InStr(TablaLeeR, "=") - 1)

@@ -19,6 +19,10 @@ Public Class NutzorTests
         File.WriteAllLines(table, {"41=A", "42=B", "4344=CD", "*0A", "/00"})
         Global.Dragoon.My.MyProject.Forms.Nutzor = Nothing
         window = Global.Dragoon.My.MyProject.Forms.Nutzor
+        ' Mono's dialogs would otherwise open in the folder of an earlier test, which is gone.
+        For Each dialog As FileDialog In {window.abrir, window.tablaload, window.guardar}
+            dialog.InitialDirectory = folder
+        Next
         window.Show()
     End Sub
 
@@ -27,10 +31,10 @@ Public Class NutzorTests
         Directory.Delete(folder, True)
     End Sub
 
-    Private Sub Press(button As Button, ParamArray answers() As String)
-        Answer(answers)
+    Private Function Press(button As Button, ParamArray answers() As String) As Queue(Of String)
+        Press = Answer(answers)
         button.PerformClick()
-    End Sub
+    End Function
 
     <Fact>
     Sub StartWaitsForARom()
@@ -58,6 +62,23 @@ Public Class NutzorTests
     End Sub
 
     <Fact>
+    Sub CargarTablaReplacesTheOldTableWhateverItsLength()
+        Dim longTable = Path.Combine(folder, "larga.tbl")
+        File.WriteAllLines(longTable, Enumerable.Repeat("99=Z", 1100))
+        Press(window.Button3, rom)
+        window.txtI.Text = "A"
+        window.txtF.Text = "B"
+        Press(window.Ctabla1a, longTable)
+        window.Button1.PerformClick()
+        Assert.Equal("Z", window.txtmostrar.Text)
+
+        File.WriteAllLines(longTable, {"", "41=A"})
+        Press(window.Ctabla1a, longTable)
+        window.Button1.PerformClick()
+        Assert.Equal("<99>", window.txtmostrar.Text)
+    End Sub
+
+    <Fact>
     Sub VisualizarDecodesCountsBytesAndDialogues()
         Press(window.Button3, rom)
         Press(window.Ctabla1a, table)
@@ -69,6 +90,10 @@ Public Class NutzorTests
         Assert.Equal("N°Diálogos: 2", window.txtInfotabla.Text)
         Assert.Equal(13, window.Progreso.Maximum)
         Assert.Equal(10, window.Progreso.Value)
+
+        window.txtF.Text = "10"
+        window.Button1.PerformClick()
+        Assert.EndsWith("<7A><7A>", window.txtmostrar.Text)
     End Sub
 
     <Fact>
@@ -92,16 +117,23 @@ Public Class NutzorTests
         window.txtmostrar.Text = "ABCD" & vbCrLf & "BA<END>"
         Press(window.Button2, dump)
         Assert.Equal(window.txtmostrar.Text, File.ReadAllText(dump))
+
+        Using locked As New FileStream(dump, FileMode.Open, FileAccess.Read, FileShare.None)
+            Assert.Empty(Press(window.Button2, dump, "OK", "OK"))
+        End Using
     End Sub
 
     <Fact>
     Sub LimpiarPantallaClearsTheTextAndTheCount()
+        window.txtI.Text = "F"
+        window.txtF.Text = "2"
         window.txtmostrar.Text = "AB"
         window.txtcontar.Text = "2"
         window.Button4.PerformClick()
         Assert.Equal("", window.txtmostrar.Text)
         Assert.Equal("0", window.txtcontar.Text)
         Assert.Equal("Pantalla limpia", window.txtInfotabla.Text)
+        Assert.Equal(0, window.Progreso.Maximum)
     End Sub
 
     <Fact>
