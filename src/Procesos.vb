@@ -18,6 +18,7 @@ Module Procesos
         Dim cadena_temp() As Byte
         Dim total_hex() As String
         Dim puntero As Integer
+        Dim tamano As Long
         With Nutzor
 
             ReDim cadena_temp(Length)
@@ -26,11 +27,12 @@ Module Procesos
             contador = 0
             iterador = 1
             FileOpen(ArchivoSec, Caja_texto, OpenMode.Binary)
+            tamano = LOF(ArchivoSec)
             For conta = 0 To Length
                 ' Binary-mode record positions are 1-based, so code is a zero-based file offset.
                 ' The loop reads Length+1 bytes so that the pair lookup still has a following byte
                 ' at the last position. Bytes past the end of the file stay 0.
-                If code < LOF(ArchivoSec) Then FileGet(ArchivoSec, cadena_temp(conta), code + 1)
+                If code < tamano Then FileGet(ArchivoSec, cadena_temp(conta), code + 1)
                 code = code + 1
                 cadena_global(conta) = cadena_temp(conta)
             Next
