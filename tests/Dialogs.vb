@@ -19,12 +19,12 @@ Module Dialogs
                 If pending.Count = 0 Then timer.Stop()
                 Dim all = Controls(top).ToList()
                 Dim buttons = all.OfType(Of Button)()
+                Dim names = {reply}
                 If reply <> "OK" AndAlso reply <> "Cancel" Then
                     all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = reply
-                    top.BeginInvoke(New Action(AddressOf buttons.First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick))
-                Else
-                    top.BeginInvoke(New Action(AddressOf buttons.First(Function(b) b.Text = reply).PerformClick))
+                    names = {"Open", "Save"}
                 End If
+                top.BeginInvoke(New Action(AddressOf buttons.First(Function(b) names.Contains(b.Text)).PerformClick))
             End Sub
         timer.Start()
         Return pending
