@@ -24,24 +24,22 @@ Public Class Nutzor
         End If
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim titomuke As String, agoraonn As String, salveme As Long, me_da_barba As Long
+        Dim inicio As Long, fin As Long
         Dim bytesaleer As Int32
         If Caja_texto.Text = "" Then
             MsgBox("¡¡¡Por favor, necesita tener una ROM en memoria!!!")
         ElseIf tablaload.FileName = "" Then
             MsgBox("¡¡Error, necesita tener una TABLA cargada en memoria!!!")
         Else
-            titomuke = txtI.Text
-            agoraonn = txtF.Text
             ' Val with the "&H" prefix reads the box as hexadecimal, and an empty box gives 0.
-            salveme = Val("&H" & titomuke)
-            me_da_barba = Val("&H" & agoraonn)
-            If salveme > me_da_barba Then
+            inicio = Val("&H" & txtI.Text)
+            fin = Val("&H" & txtF.Text)
+            If inicio > fin Then
                 MsgBox("La dirección inicial no puede ser mayor que la final =)")
             Else
                 ' For example, start 100 and end 1FF give 255 (&HFF) bytes.
-                bytesaleer = me_da_barba - salveme
-                txtmostrar.Text = Visualizar(salveme, Caja_texto.Text, bytesaleer)
+                bytesaleer = fin - inicio
+                txtmostrar.Text = Visualizar(inicio, Caja_texto.Text, bytesaleer)
             End If
         End If
     End Sub
@@ -87,18 +85,16 @@ l99:
     End Sub
 
     Private Sub txtcontar_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtcontar.TextChanged
-        Dim granville As String, waytocloud As String, sampau As Long, darksora As Long, poised As Long
+        Dim inicio As Long, fin As Long, bytesaleer As Long
 
-        granville = txtI.Text
-        waytocloud = txtF.Text
-        sampau = Val("&H" & granville)
-        darksora = Val("&H" & waytocloud)
-        poised = darksora - sampau
+        inicio = Val("&H" & txtI.Text)
+        fin = Val("&H" & txtF.Text)
+        bytesaleer = fin - inicio
         ' Maximum is worked out again from the address boxes on every change, so later edits to
         ' them take effect. A start after the end gives 0.
-        Progreso.Maximum = Math.Max(poised, 0)
+        Progreso.Maximum = Math.Max(bytesaleer, 0)
         ' Value is only set while it is below Maximum, which keeps it inside the bar's range.
-        If Val(txtcontar.Text) < poised Then
+        If Val(txtcontar.Text) < bytesaleer Then
             Progreso.Value = Val(txtcontar.Text)
         End If
     End Sub
