@@ -56,8 +56,7 @@ Public Class Nutzor
             FileClose(1)
         End If
 l99:
-        If Err.Number = 0 Then
-        Else
+        If Err.Number <> 0 Then
             MsgBox("No se pudo guardar el texto: " & Err.Description)
         End If
     End Sub
