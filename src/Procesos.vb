@@ -3,7 +3,6 @@ Module Procesos
     Dim contador As Integer
     Dim cadena_value1(1000) As String
     Dim cadena_value2(1000) As String
-    Dim mitabla(500) As String
     ''' <summary>
     ''' Holds the bytes read by Visualizar, so Length must not exceed 900000.
     ''' </summary>
@@ -13,11 +12,9 @@ Module Procesos
         Dim dialogos As String
         Dim ArchivoSec, k, n, conta, contar As Integer
         Dim Bite1, Bite2 As String
-        Dim sol As String
         Dim iterador As Integer
         Dim cadena_temp() As Byte
         Dim total_hex() As String
-        Dim puntero As Integer
         Dim tamano As Long
         With Nutzor
 
@@ -25,7 +22,6 @@ Module Procesos
             ReDim total_hex(Length)
             ArchivoSec = FreeFile()
             contador = 0
-            iterador = 1
             FileOpen(ArchivoSec, Caja_texto, OpenMode.Binary)
             tamano = LOF(ArchivoSec)
             For conta = 0 To Length
@@ -37,13 +33,11 @@ Module Procesos
                 cadena_global(conta) = cadena_temp(conta)
             Next
             FileClose(ArchivoSec)
-            Dim vfk As String
+            Dim par_hex As String
             For k = 0 To Length - 1
                 Bit1 = cadena_global(k)
                 Bite1 = Hex(Bit1)
-                puntero = k
-                puntero = puntero + 1
-                Bit2 = cadena_global(puntero)
+                Bit2 = cadena_global(k + 1)
                 Bite2 = Hex(Bit2)
                 ' Hex gives no leading zero and uses uppercase, so table keys must be two
                 ' uppercase digits per byte: 10 becomes "0A".
@@ -53,7 +47,7 @@ Module Procesos
                 If Len(Bite2) = 1 Then
                     Bite2 = "0" + Bite2
                 End If
-                vfk = Bite1 + Bite2
+                par_hex = Bite1 + Bite2
 
                 ' Entries are tried in table order, and the first one matching either the single
                 ' byte or the byte pair wins.
@@ -65,11 +59,10 @@ Module Procesos
                         Exit For
                     Else
                         If Bite1 <> cadena_value1(n) Then
-                            sol = "<" & Bite1 & ">"
-                            total_hex(k) = sol
+                            total_hex(k) = "<" & Bite1 & ">"
                         End If
                     End If
-                    If vfk = cadena_value1(n) Then
+                    If par_hex = cadena_value1(n) Then
                         total_hex(k) = cadena_value2(n)
                         ' A pair match consumes the next byte too, so that byte's slot stays empty
                         ' and adds nothing to the text.
