@@ -1,5 +1,4 @@
 Module Procesos
-    Dim hexxa, value As String
     Dim contador As Integer
     Dim cadena_value1(1000) As String
     Dim cadena_value2(1000) As String
@@ -110,23 +109,17 @@ Module Procesos
                     ReDim Preserve cadena_value1(index), cadena_value2(index)
                     If InStr(1, TablaLeeR, "=") > 0 Then
                         ' For "41=A", the key is "41" and the value is "A".
-                        hexxa = Microsoft.VisualBasic.Left(TablaLeeR, InStr(TablaLeeR, "=") - 1)
-                        value = Microsoft.VisualBasic.Right(TablaLeeR, Len(TablaLeeR) - InStr(TablaLeeR, "="))
-                        cadena_value1(index) = hexxa
-                        cadena_value2(index) = value
+                        cadena_value1(index) = Microsoft.VisualBasic.Left(TablaLeeR, InStr(TablaLeeR, "=") - 1)
+                        cadena_value2(index) = Microsoft.VisualBasic.Right(TablaLeeR, Len(TablaLeeR) - InStr(TablaLeeR, "="))
                     End If
 
                     If Microsoft.VisualBasic.Left(TablaLeeR, 1) = "/" Then
-                        hexxa = Microsoft.VisualBasic.Right(TablaLeeR, Len(TablaLeeR) - 1)
-                        value = "<END>" & vbCrLf & vbCrLf
-                        cadena_value1(index) = hexxa
-                        cadena_value2(index) = value
+                        cadena_value1(index) = Microsoft.VisualBasic.Right(TablaLeeR, Len(TablaLeeR) - 1)
+                        cadena_value2(index) = "<END>" & vbCrLf & vbCrLf
                     End If
                     If Microsoft.VisualBasic.Left(TablaLeeR, 1) = "*" Then
-                        hexxa = Microsoft.VisualBasic.Right(TablaLeeR, Len(TablaLeeR) - 1)
-                        value = vbCrLf
-                        cadena_value1(index) = hexxa
-                        cadena_value2(index) = value
+                        cadena_value1(index) = Microsoft.VisualBasic.Right(TablaLeeR, Len(TablaLeeR) - 1)
+                        cadena_value2(index) = vbCrLf
                     End If
                     ' Every line takes a slot, even one with no entry.
                     index = index + 1
