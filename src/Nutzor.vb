@@ -104,8 +104,8 @@ l99:
         ' Enter becomes a Tab keystroke and is then swallowed as 0.
         Tabula(KeyAscii)
 
-        ' Backspace (8) passes, and any other key that is not a hex digit is blocked.
-        If KeyAscii <> 8 Then
+        ' Backspace passes, and any other key that is not a hex digit is blocked.
+        If KeyAscii <> System.Windows.Forms.Keys.Back Then
             If InStr("0123456789ABCDEFabcdef", Chr(KeyAscii)) = 0 Then
                 KeyAscii = 0
             End If
@@ -132,7 +132,7 @@ l99:
 
         Tabula(KeyAscii)
 
-        If KeyAscii <> 8 Then
+        If KeyAscii <> System.Windows.Forms.Keys.Back Then
             If InStr("0123456789ABCDEFabcdef", Chr(KeyAscii)) = 0 Then
                 KeyAscii = 0
             End If
